@@ -264,13 +264,13 @@ Public Class PanGen
 
             'formats the output
             If ContentBox.Find("Chief Deity") = -1 Then
-                ContentBox.SelectionStart = ContentBox.Find("Chief Deities:")
+                ContentBox.Select(ContentBox.Find("Chief Deities:"), "Chief Deities:".Length)
             Else
-                ContentBox.SelectionStart = ContentBox.Find("Chief Deity:")
+                ContentBox.Select(ContentBox.Find("Chief Deity:"), "Chief Deity:".Length)
             End If
             ContentBox.SelectionFont = italf
             If ContentBox.Find("Other Deities") <> -1 Then
-                ContentBox.SelectionStart = ContentBox.Find("Other Deities:")
+                ContentBox.Select(ContentBox.Find("Other Deities:"), "Other Deities:".Length)
                 ContentBox.SelectionFont = italf
             End If
             For Each x As String In deities
@@ -280,6 +280,7 @@ Public Class PanGen
                     ' found again.
                     Dim pos As Integer = ContentBox.Find(x)
                     While pos >= 0
+                        ContentBox.Select(pos, x.Length)
                         ContentBox.SelectionFont = boldf
                         pos = ContentBox.Find(x, pos + 1, RichTextBoxFinds.MatchCase)
                     End While

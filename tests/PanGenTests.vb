@@ -29,6 +29,19 @@ Public Class PanGenTests
         Return form
     End Function
 
+    ' The lines that open a deity's paragraph, each checked to read "<Name>, the God of" or "the
+    ' Goddess of", and the names they start with.
+    Private Shared Function DeityNames(lines() As String) As List(Of String)
+        Dim names As New List(Of String)
+        For i As Integer = 1 To lines.Length - 1
+            If lines(i - 1) = "" AndAlso lines(i).StartsWith(vbTab) Then
+                Assert.Matches("^\t[^ ,]+, the (God|Goddess) of \w", lines(i))
+                names.Add(lines(i).Substring(1, lines(i).IndexOf(",") - 1))
+            End If
+        Next
+        Return names
+    End Function
+
     <Fact>
     Public Sub Start_ShowsTheTitledWindowWithTheBoxReadOnlyAndEditToolsHidden()
         Using form = Start()
@@ -36,6 +49,28 @@ Public Class PanGenTests
             Assert.True(form.Visible)
             Assert.True(form.ContentBox.ReadOnly)
             Assert.False(form.EditTools.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GeneratePantheon_FillsTheLockedBoxWithStyledDeities()
+        Using form = Start()
+            form.GenButton.PerformClick()
+
+            Dim first As String = form.ContentBox.Text
+            Assert.Matches("^  Chief Deit(y|ies):", first)
+            Assert.Contains(vbCrLf & "  Other Deities:" & vbCrLf, first)
+            Dim rtf As String = form.ContentBox.Rtf
+            Assert.Matches("\\i Chief Deit(y|ies):\\i0", rtf)
+            Assert.Contains("\i Other Deities:\i0", rtf)
+            For Each name As String In DeityNames(form.ContentBox.Lines)
+                Assert.Contains("\b " & name & "\b0", rtf)
+            Next
+            Assert.Equal("Generate New Pantheon", form.GenButton.Text)
+            Assert.True(form.ContentBox.ReadOnly)
+
+            form.GenButton.PerformClick()
+            Assert.NotEqual(first, form.ContentBox.Text)
         End Using
     End Sub
 
