@@ -54,7 +54,8 @@ Public Class PanGenTests
     End Sub
 
     ' The lines that open a deity's paragraph, each checked to read "<Name>, the God of" or "the
-    ' Goddess of", and the names they start with.
+    ' Goddess of", and the names they start with. The lines come from Text: Mono's
+    ' TextBoxBase.Lines now and then throws ArgumentOutOfRangeException after restyling.
     Private Shared Function DeityNames(lines() As String) As List(Of String)
         Dim names As New List(Of String)
         For i As Integer = 1 To lines.Length - 1
@@ -87,7 +88,7 @@ Public Class PanGenTests
             Dim rtf As String = form.ContentBox.Rtf
             Assert.Matches("\\i Chief Deit(y|ies):\\i0", rtf)
             Assert.Contains("\i Other Deities:\i0", rtf)
-            For Each name As String In DeityNames(form.ContentBox.Lines)
+            For Each name As String In DeityNames(form.ContentBox.Text.Split({vbCrLf}, StringSplitOptions.None))
                 Assert.Contains("\b " & name & "\b0", rtf)
             Next
             Assert.Equal("Generate New Pantheon", form.GenButton.Text)
@@ -197,7 +198,7 @@ Public Class PanGenTests
             Dim counts As New HashSet(Of Integer)
             For attempt As Integer = 1 To 40
                 form.genPantheon()
-                Dim lines() As String = form.ContentBox.Lines
+                Dim lines() As String = form.ContentBox.Text.Split({vbCrLf}, StringSplitOptions.None)
                 Dim chiefs As Integer = DeityNames(lines.Take(Array.IndexOf(lines, "  Other Deities:")).ToArray()).Count
                 Assert.Equal(If(chiefs = 1, "  Chief Deity:", "  Chief Deities:"), lines(0))
                 counts.Add(chiefs)
