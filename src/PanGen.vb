@@ -406,11 +406,11 @@ Public Class PanGen
 
         If MsgBox("Your results will print to your default printer.", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
-            ' A relative path, so the file lands in the current working directory and is
-            ' overwritten on each print. It stays after printing starts because Process.Start does
-            ' not wait for the printing program to read it; delTemp removes it when the form
-            ' closes.
-            Dim temp As String = "temp.rtf"
+            ' In the system's temporary folder, not the working directory (which the save dialog
+            ' may have moved to the user's folder), and overwritten on each print. It stays after
+            ' printing starts because Process.Start does not wait for the printing program to read
+            ' it; delTemp removes it when the form closes.
+            Dim temp As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "temp.rtf")
             ContentBox.SaveFile(temp)
 
             Dim startInfo As New ProcessStartInfo
@@ -437,10 +437,10 @@ Public Class PanGen
 
     'in case the temp file hasn't been deleted yet
     Private Sub delTemp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        ' Same relative path as in PrintBtn_Click, so it resolves against the current working
-        ' directory.
-        If System.IO.File.Exists("temp.rtf") Then
-            System.IO.File.Delete("temp.rtf")
+        ' Same path as in PrintBtn_Click.
+        Dim temp As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "temp.rtf")
+        If System.IO.File.Exists(temp) Then
+            System.IO.File.Delete(temp)
         End If
     End Sub
 

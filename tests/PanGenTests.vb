@@ -2,13 +2,14 @@
 
 ''' <summary>
 ''' Drives PanGen as a user does, one job a test, then the rules that the jobs rest on. Each test
-''' works in a temporary folder of its own, which is also the working directory for temp.rtf.
+''' works in a temporary folder of its own, which is also the working directory.
 ''' </summary>
 Public Class PanGenTests
     Implements IDisposable
 
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly workingDirectory As String = Environment.CurrentDirectory
+    Private ReadOnly printed As String = Path.Combine(Path.GetTempPath(), "temp.rtf")
 
     Public Sub New()
         Directory.CreateDirectory(folder)
@@ -18,6 +19,7 @@ Public Class PanGenTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.CurrentDirectory = workingDirectory
         Directory.Delete(folder, True)
+        File.Delete(printed)
     End Sub
 
     ' Creates the form as the program's start does, through My.MyApplication.OnCreateMainForm, and shows it.
@@ -158,26 +160,27 @@ Public Class PanGenTests
     <Fact>
     Public Sub PrintResults_WritesTempRtfOnlyWhenConfirmed()
         Using form = Start()
+            File.Delete(printed)
             form.GenButton.PerformClick()
             Answer(Sub(confirm) confirm.DialogResult = DialogResult.Cancel)
             form.PrintBtn.PerformClick()
-            Assert.False(File.Exists("temp.rtf"))
+            Assert.False(File.Exists(printed))
 
             ' Under Mono the hand-off to the shell's print verb fails (the README's host limit).
             Answer(Sub(confirm) confirm.DialogResult = DialogResult.OK)
             Assert.Throws(Of Win32Exception)(Sub() form.PrintBtn.PerformClick())
-            Assert.Equal(form.ContentBox.Rtf, File.ReadAllText("temp.rtf"))
+            Assert.Equal(form.ContentBox.Rtf, File.ReadAllText(printed))
         End Using
     End Sub
 
     <Fact>
     Public Sub ClosingTheWindow_RemovesTempRtf()
         Using form = Start()
-            File.WriteAllText("temp.rtf", "")
+            File.WriteAllText(printed, "")
 
             form.Close()
 
-            Assert.False(File.Exists("temp.rtf"))
+            Assert.False(File.Exists(printed))
         End Using
     End Sub
 
