@@ -406,8 +406,7 @@ Public Class PanGen
 
         If MsgBox("Your results will print to your default printer.", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
-            ' In the system's temporary folder, not the working directory (which the save dialog
-            ' may have moved to the user's folder), and overwritten on each print. It stays after
+            ' In the system's temporary folder, and overwritten on each print. It stays after
             ' printing starts because Process.Start does not wait for the printing program to read
             ' it; delTemp removes it when the form closes.
             Dim temp As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "temp.rtf")
