@@ -90,7 +90,7 @@ Public Class PanGen
         Dim type As Integer
         Dim d As Random
 
-        Dim type1(), deities() As String
+        Dim genders() As Integer, deities() As String
         Dim p1, p2, p3, p4, l, c As Integer
         Dim name2, ta1, add As String
         Dim femaleRel(), maleRel() As String
@@ -125,15 +125,14 @@ Public Class PanGen
         ReDim deities(chance)
         deities(0) = "certain mortals"
 
-        ReDim type1(chance)
+        ReDim genders(chance)
         ' 30 is the last index of both nameAMF and nameAMCF, each an empty ending. A name uses at
         ' most one of the two endings, the one matching its gender.
         l = 30
         c = 30
         For i As Integer = 0 To chance
-            ' 0 is female and 1 is male, as in gender; the number is stored as text and compared
-            ' with 0 and 1 below.
-            type1(i) = d.Next(0, gender.Length)
+            ' 0 is female and 1 is male, as in gender.
+            genders(i) = d.Next(0, gender.Length)
 
             'character name parts
             p1 = d.Next(0, name1A.Length)
@@ -156,7 +155,7 @@ Public Class PanGen
             ' Half the names get a gendered ending: nameAMF for goddesses, nameAMCF for gods; the
             ' other ending stays at index 30.
             If d.Next(0, 2) = 1 Then
-                Select Case type1(i)
+                Select Case genders(i)
                     Case 0
                         l = d.Next(0, nameAMF.Length)
                         c = 30
@@ -186,7 +185,7 @@ Public Class PanGen
             temp = temp & ControlChars.CrLf & ControlChars.Tab & deities(i)
 
             'determines the gender of the deity
-            Select Case type1(i)
+            Select Case genders(i)
                 Case 0
                     temp = temp & ", the Goddess of "
                 Case 1
@@ -206,7 +205,7 @@ Public Class PanGen
             name2 = ""
             ta1 = ""
             add = ""
-            Select Case type1(i)
+            Select Case genders(i)
                 Case 0
                     name2 = "She"
                     ta1 = "Her"
@@ -246,7 +245,7 @@ Public Class PanGen
 
             temp = temp & " with " & deities(one1) & ". " & name2 & " is the "
             'adds the relationship (god or goddess)
-            Select Case type1(i)
+            Select Case genders(i)
                 Case 0
                     femaleRel = {"mother", "sister", "daughter", "cousin", "wife", "sister", "sister", "aunt", "daughter", "niece"}
                     temp = temp & gen(femaleRel)
