@@ -92,7 +92,7 @@ Public Class PanGen
 
         Dim genders() As Integer, deities() As String
         Dim p1, p2, p3, p4, l, c As Integer
-        Dim name2, ta1, add As String
+        Dim pronoun, possessive, objectPronoun As String
         Dim femaleRel(), maleRel() As String
 
         temp = "" 'initial reset
@@ -202,35 +202,35 @@ Public Class PanGen
             End If
 
             'determines the character's gender
-            name2 = ""
-            ta1 = ""
-            add = ""
+            pronoun = ""
+            possessive = ""
+            objectPronoun = ""
             Select Case genders(i)
                 Case 0
-                    name2 = "She"
-                    ta1 = "Her"
-                    add = "her"
+                    pronoun = "She"
+                    possessive = "Her"
+                    objectPronoun = "her"
                 Case 1
-                    name2 = "He"
-                    ta1 = "His"
-                    add = "him"
+                    pronoun = "He"
+                    possessive = "His"
+                    objectPronoun = "him"
             End Select
 
             'adds the character's descriptions
             temp = temp & (", is " & gen(beauty) & ", with " & gen(skin))
             temp = temp & " skin, " & gen(hairlen) & gen(hairtype)
             temp = temp & gen(haircolor) & " hair, and eyes the color of "
-            temp = temp & splic(eyes, 1, 0) & ". " & name2 & " is "
+            temp = temp & splic(eyes, 1, 0) & ". " & pronoun & " is "
             temp = temp & gen(height) & " and " & gen(build)
-            temp = temp & ", and " & gen(fpexp) & ". " & name2 & " " + "usually wears " & gen(outfit) & " dyed " & splic(color, 2, 0).ToLower() & "."
+            temp = temp & ", and " & gen(fpexp) & ". " & pronoun & " " + "usually wears " & gen(outfit) & " dyed " & splic(color, 2, 0).ToLower() & "."
             temp = temp + ControlChars.CrLf + ControlChars.Tab
             ' A second set of 1 to 3 domains from portfolio, whose used entries are already
             ' blanked, so these differ from every domain drawn from portfolio so far.
-            temp = temp & name2 & " is also associated with " & splic(portfolio, 3, 0).ToLower & ". " & name2 & " "
-            temp = temp & "is often worshipped by " & gen(worship3) & ". " & ta1 & " " & gen(worship)
+            temp = temp & pronoun & " is also associated with " & splic(portfolio, 3, 0).ToLower & ". " & pronoun & " "
+            temp = temp & "is often worshipped by " & gen(worship3) & ". " & possessive & " " & gen(worship)
             temp = temp & " followers can be primarily distinguished by " & gen(worship2) & ". "
-            temp = temp & "There are " & gen(shrines) & " " & gen(shrines2) & " " & add & " " & gen(shrines3) & ". "
-            temp = temp & "There are many myths involving " & ta1.ToLower & " " & gen(eventsA)
+            temp = temp & "There are " & gen(shrines) & " " & gen(shrines2) & " " & objectPronoun & " " & gen(shrines3) & ". "
+            temp = temp & "There are many myths involving " & possessive.ToLower & " " & gen(eventsA)
 
             'determines the relationship (god or goddess)
             Dim one1, two1 As Integer
@@ -243,7 +243,7 @@ Public Class PanGen
                 two1 = d.Next(0, deities.Length)
             Loop
 
-            temp = temp & " with " & deities(one1) & ". " & name2 & " is the "
+            temp = temp & " with " & deities(one1) & ". " & pronoun & " is the "
             'adds the relationship (god or goddess)
             Select Case genders(i)
                 Case 0
@@ -254,7 +254,7 @@ Public Class PanGen
                     temp = temp & gen(maleRel)
             End Select
 
-            temp = temp & " of " & deities(two1) & ". " & name2 & " is known to "
+            temp = temp & " of " & deities(two1) & ". " & pronoun & " is known to "
             temp = temp & gen(actB) & " " & gen(events) & ". "
             ' The whole text is reassigned on every pass, which drops earlier styling, so the
             ' headers and all names are restyled each time and only the last pass's styling
