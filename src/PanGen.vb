@@ -222,7 +222,7 @@ Public Class PanGen
             temp = temp & gen(haircolor) & " hair, and eyes the color of "
             temp = temp & splic(eyes, 1, 0) & ". " & pronoun & " is "
             temp = temp & gen(height) & " and " & gen(build)
-            temp = temp & ", and " & gen(fpexp) & ". " & pronoun & " " + "usually wears " & gen(outfit) & " dyed " & splic(color, 2, 0).ToLower() & "."
+            temp = temp & ", and " & gen(fpexp) & ". " & pronoun & " usually wears " & gen(outfit) & " dyed " & splic(color, 2, 0).ToLower() & "."
             temp = temp + ControlChars.CrLf + ControlChars.Tab
             ' A second set of 1 to 3 domains from portfolio, whose used entries are already
             ' blanked, so these differ from every domain drawn from portfolio so far.
