@@ -233,17 +233,18 @@ Public Class PanGen
             temp = temp & "There are many myths involving " & possessive.ToLower & " " & gen(eventsA)
 
             'determines the relationship (god or goddess)
-            Dim one1, two1 As Integer
-            one1 = 0
-            two1 = 0
-            ' Repeats until one1 is another deity and two1 is neither this deity nor deity 0; one1
-            ' and two1 may be the same deity. Starting both at 0 forces at least one draw.
-            Do While one1 = i Or two1 = i Or two1 = 0
-                one1 = d.Next(0, deities.Length)
-                two1 = d.Next(0, deities.Length)
+            Dim partner, relative As Integer
+            partner = 0
+            relative = 0
+            ' Repeats until partner is another deity and relative is neither this deity nor deity
+            ' 0; partner and relative may be the same deity. Starting both at 0 forces at least one
+            ' draw.
+            Do While partner = i Or relative = i Or relative = 0
+                partner = d.Next(0, deities.Length)
+                relative = d.Next(0, deities.Length)
             Loop
 
-            temp = temp & " with " & deities(one1) & ". " & pronoun & " is the "
+            temp = temp & " with " & deities(partner) & ". " & pronoun & " is the "
             'adds the relationship (god or goddess)
             Select Case genders(i)
                 Case 0
@@ -254,7 +255,7 @@ Public Class PanGen
                     temp = temp & gen(maleRel)
             End Select
 
-            temp = temp & " of " & deities(two1) & ". " & pronoun & " is known to "
+            temp = temp & " of " & deities(relative) & ". " & pronoun & " is known to "
             temp = temp & gen(actB) & " " & gen(events) & ". "
             ' The whole text is reassigned on every pass, which drops earlier styling, so the
             ' headers and all names are restyled each time and only the last pass's styling
