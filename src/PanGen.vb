@@ -86,8 +86,8 @@ Public Class PanGen
         Dim temp As String
 
         Dim countG As Integer
-        Dim chance As Integer
-        Dim type As Integer
+        Dim lastDeity As Integer
+        Dim chiefCount As Integer
         Dim d As Random
 
         Dim genders() As Integer, deities() As String
@@ -103,34 +103,35 @@ Public Class PanGen
         countG = d.Next(0, 7)
 
         If countG = 2 Then
-            chance = d.Next(3, 13)
+            lastDeity = d.Next(3, 13)
         Else
-            chance = d.Next(4, 8)
+            lastDeity = d.Next(4, 8)
         End If
 
         'determines whether a chief deity exists
-        type = d.Next(1, 3)
-        ' type is 1 or 2 and is the number of chief deities; chance grows by the same amount.
-        ' Example: base 5 and type 2 give chance 7, so 8 deities with indices 0 and 1 as chiefs.
-        If type = 1 Then
+        chiefCount = d.Next(1, 3)
+        ' chiefCount is 1 or 2 and is the number of chief deities; lastDeity grows by the same
+        ' amount. Example: base 5 and chiefCount 2 give lastDeity 7, so 8 deities with indices 0
+        ' and 1 as chiefs.
+        If chiefCount = 1 Then
             temp = temp & "  Chief Deity:"
-            chance = chance + 1
+            lastDeity = lastDeity + 1
         Else
             temp = temp & "  Chief Deities:"
-            chance = chance + 2
+            lastDeity = lastDeity + 2
         End If
 
-        ' Upper bound chance gives chance + 1 deities, at least 5, so the relation loop below
-        ' always has other deities to pick.
-        ReDim deities(chance)
+        ' Upper bound lastDeity gives lastDeity + 1 deities, at least 5, so the relation loop
+        ' below always has other deities to pick.
+        ReDim deities(lastDeity)
         deities(0) = "certain mortals"
 
-        ReDim genders(chance)
+        ReDim genders(lastDeity)
         ' 30 is the last index of both nameAMF and nameAMCF, each an empty ending. A name uses at
         ' most one of the two endings, the one matching its gender.
         l = 30
         c = 30
-        For i As Integer = 0 To chance
+        For i As Integer = 0 To lastDeity
             ' 0 is female and 1 is male, as in gender.
             genders(i) = d.Next(0, gender.Length)
 
@@ -173,10 +174,10 @@ Public Class PanGen
         Next
 
         'creates the initial output
-        For i As Integer = 0 To chance
+        For i As Integer = 0 To lastDeity
             'outputs before the deity
-            If i = type Then
-                ' The header goes before the first non-chief deity, index type.
+            If i = chiefCount Then
+                ' The header goes before the first non-chief deity, index chiefCount.
                 temp = temp & ControlChars.CrLf & ControlChars.CrLf & "  Other Deities:"
             End If
             temp = temp & ControlChars.CrLf
@@ -193,9 +194,9 @@ Public Class PanGen
             End Select
 
             'determines the portfolio of the deity
-            If i < type Then
-                ' Chief deities, the indices below type, take domains only from portfolioGOD; the
-                ' rest draw from the combined list.
+            If i < chiefCount Then
+                ' Chief deities, the indices below chiefCount, take domains only from portfolioGOD;
+                ' the rest draw from the combined list.
                 temp = temp & splic(portfolioGOD, 3, 0)
             Else
                 temp = temp & splic(portfolio, 3, 0)
