@@ -91,7 +91,7 @@ Public Class PanGen
         Dim d As Random
 
         Dim genders() As Integer, deities() As String
-        Dim p1, p2, p3, p4, l, c As Integer
+        Dim p1, p2, p3, p4, femaleEnding, maleEnding As Integer
         Dim pronoun, possessive, objectPronoun As String
         Dim femaleRel(), maleRel() As String
 
@@ -129,8 +129,8 @@ Public Class PanGen
         ReDim genders(lastDeity)
         ' 30 is the last index of both nameAMF and nameAMCF, each an empty ending. A name uses at
         ' most one of the two endings, the one matching its gender.
-        l = 30
-        c = 30
+        femaleEnding = 30
+        maleEnding = 30
         For i As Integer = 0 To lastDeity
             ' 0 is female and 1 is male, as in gender.
             genders(i) = d.Next(0, gender.Length)
@@ -158,19 +158,19 @@ Public Class PanGen
             If d.Next(0, 2) = 1 Then
                 Select Case genders(i)
                     Case 0
-                        l = d.Next(0, nameAMF.Length)
-                        c = 30
+                        femaleEnding = d.Next(0, nameAMF.Length)
+                        maleEnding = 30
                     Case 1
-                        c = d.Next(0, nameAMCF.Length)
-                        l = 30
+                        maleEnding = d.Next(0, nameAMCF.Length)
+                        femaleEnding = 30
                 End Select
             Else
-                l = 30
-                c = 30
+                femaleEnding = 30
+                maleEnding = 30
             End If
 
             'makes a full name for the character
-            deities(i) = name1A(p1) & name2A(p2) & name3A(p3) & name4A(p4) & nameAMF(l) & nameAMCF(c)
+            deities(i) = name1A(p1) & name2A(p2) & name3A(p3) & name4A(p4) & nameAMF(femaleEnding) & nameAMCF(maleEnding)
         Next
 
         'creates the initial output
