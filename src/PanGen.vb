@@ -85,7 +85,7 @@ Public Class PanGen
         'actual pantheon creation
         Dim temp As String
 
-        Dim countG As Integer
+        Dim sizeRoll As Integer
         Dim lastDeity As Integer
         Dim chiefCount As Integer
         Dim d As Random
@@ -98,11 +98,11 @@ Public Class PanGen
         temp = "" 'initial reset
 
         d = New Random
-        ' countG only matters when it is 2, one chance in 7: then the base count is 3 to 12,
+        ' sizeRoll only matters when it is 2, one chance in 7: then the base count is 3 to 12,
         ' otherwise 4 to 7. Next excludes its upper bound.
-        countG = d.Next(0, 7)
+        sizeRoll = d.Next(0, 7)
 
-        If countG = 2 Then
+        If sizeRoll = 2 Then
             lastDeity = d.Next(3, 13)
         Else
             lastDeity = d.Next(4, 8)
